@@ -2,9 +2,9 @@
 Public Class AboutBox1
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents LabelProductName As New Label With {.AutoSize = True, .Location = New Point(12, 12)}
-    Friend WithEvents LabelVersion As New Label With {.AutoSize = True, .Location = New Point(12, 36)}
-    Friend WithEvents OKButton As New Button With {.Text = "OK", .Location = New Point(172, 64), .DialogResult = DialogResult.OK}
+    Friend LabelProductName As New Label With {.AutoSize = True, .Location = New Point(12, 12)}
+    Friend LabelVersion As New Label With {.AutoSize = True, .Location = New Point(12, 36)}
+    Friend OKButton As New Button With {.Text = "OK", .Location = New Point(172, 64), .DialogResult = DialogResult.OK}
 
     Public Sub New()
         ' The program's own assembly, which is the one that My.Application.Info reads when it runs.
