@@ -7,7 +7,7 @@ Imports timer_act
 
 ' Starts Form1 as the program does and raises the events that a user or the clock would.
 Friend Module Harness
-    Private Const Hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+    Friend Const Hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
 
     ' The program's own start: My.MyApplication.OnCreateMainForm picks the main form, which then
     ' loads. Unless told to keep them, the settings start from their defaults, all False (Mono's
@@ -75,14 +75,14 @@ Friend Class Answers
     End Sub
 
     ' Mono's forms say here that they are on their way out: each showing starts with it False.
-    Private Shared ReadOnly Closing As FieldInfo = GetType(Form).GetField("closing", BindingFlags.NonPublic Or BindingFlags.Instance)
+    Private Shared ReadOnly Closing As FieldInfo = GetType(Form).GetField("closing", Hidden)
 
     Private Sub Poll_Tick(sender As Object, e As EventArgs) Handles Poll.Tick
         For Each box As Form In Application.OpenForms
             If box.Modal AndAlso box.Visible AndAlso Not Closing.GetValue(box) Then
                 Boxes.Add(box)
                 ' Mono's message box keeps its text in this field.
-                Dim text As FieldInfo = box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                Dim text As FieldInfo = box.GetType().GetField("msgbox_text", Hidden)
                 If text Is Nothing Then
                     ' Any other dialog is closed with its OK button.
                     CType(box.AcceptButton, Button).PerformClick()
