@@ -198,7 +198,7 @@ ByVal dwReason As Integer) As Boolean
                 ExitWindowsEx(ExitWindows.EWX_REBOOT, 0)
                 MsgBox("再起動するよ")
             ElseIf Action = 3 Then
-                Application.SetSuspendState(PowerState.Hibernate, False, False)
+                Application.SetSuspendState(PowerState.Suspend, False, False)
                 MsgBox("スリープするよ")
             ElseIf Action = 4 Then
                 ExitWindowsEx(ExitWindows.EWX_LOGOFF, 0)
@@ -281,13 +281,13 @@ ByVal dwReason As Integer) As Boolean
 
     Private Sub Form1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         ' With the tray option on, closing a visible form only hides it. A hidden form, such as
-        ' when the tray menu exits, is allowed to close.
-        If CheckBox3.Checked = True And Me.Visible = True Then
+        ' when the tray menu exits, is allowed to close, and so is the form when Windows shuts down.
+        If CheckBox3.Checked = True And Me.Visible = True And e.CloseReason <> CloseReason.WindowsShutDown Then
             NotifyIcon1.Visible = True
             e.Cancel = True
             Me.Hide()
         End If
-        If CheckBox3.Checked = False Then
+        If e.Cancel = False Then
             ' Disposing the icon here removes it from the tray when the app really closes.
             NotifyIcon1.Dispose()
         End If

@@ -37,8 +37,9 @@ Public Class SettingsTests
     <Fact>
     Sub TrayKeepsTheProgramUntilItsMenuEndsIt()
         Using form As Form1 = StartForm(), boxes As New Answers(DialogResult.OK, DialogResult.No, DialogResult.Yes)
-            Dim exiting As Boolean = False
+            Dim exiting As Boolean = False, iconGone As Boolean = False
             AddHandler form.FormClosing, Sub(sender, e) exiting = e.CloseReason = CloseReason.ApplicationExitCall
+            AddHandler form.NotifyIcon1.Disposed, Sub() iconGone = True
             form.CheckBox3.Checked = True
             Assert.True(timer_act.My.Settings.常駐化)
             ' Closing the window only hides it in the tray.
@@ -51,13 +52,20 @@ Public Class SettingsTests
             ' The tray menu's exit asks first, and only Yes ends the program.
             form.Close()
             form.終了ToolStripMenuItem.PerformClick()
-            Assert.False(exiting)
+            Assert.False(exiting Or iconGone)
             form.終了ToolStripMenuItem.PerformClick()
-            Assert.True(exiting)
+            ' Ending takes the icon out of the tray.
+            Assert.True(exiting And iconGone)
             ' Application.Exit also left a quit for this thread's message loop: take it here, or it
             ' would end the next test's message boxes.
             Application.DoEvents()
             Assert.Equal({"常駐化を有効にしました", "Timer actを終了しますか？", "Timer actを終了しますか？"}, boxes.Said)
+        End Using
+        ' A system shutdown, such as the one the shutdown action asks for, is not held up.
+        Using form As Form1 = StartForm(keepSettings:=True)
+            Dim shutdown As New FormClosingEventArgs(CloseReason.WindowsShutDown, False)
+            Raise(form, "OnFormClosing", shutdown)
+            Assert.False(shutdown.Cancel)
         End Using
     End Sub
 
