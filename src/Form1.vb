@@ -4,7 +4,7 @@ Public Class Form1
     Dim timer(1) As Long
     Dim SetTime As Integer
     Dim T As Integer
-    Dim CountTimeu As Decimal
+    Dim CountTimeh As Decimal
     Dim CountTimem As Decimal
     Dim counttimes As Decimal
     ' アクション
@@ -142,8 +142,8 @@ ByVal dwReason As Integer) As Boolean
             Timer1.Enabled = False
             Button1.Text = "再開"
             ' This splits the remaining seconds into hours, minutes and seconds. For example,
-            ' counttimes 3725.5 gives CountTimem 62 and CountTimeu 1, shown as 1 h 2 min 5 s.
-            Me.Text = "timer act - 残り" & CountTimeu & "時間" & (CountTimem - CountTimeu * 60) & "分" & Int((counttimes - CountTimem * 60)) & "秒 (停止中)"
+            ' counttimes 3725.5 gives CountTimem 62 and CountTimeh 1, shown as 1 h 2 min 5 s.
+            Me.Text = "timer act - 残り" & CountTimeh & "時間" & (CountTimem - CountTimeh * 60) & "分" & Int((counttimes - CountTimem * 60)) & "秒 (停止中)"
         ElseIf T > 0 And Timer1.Enabled = False Then
             Timer1.Enabled = True
             Button1.Text = "停止"
@@ -174,7 +174,7 @@ ByVal dwReason As Integer) As Boolean
         ' counttimes holds the remaining seconds and loses half a second per tick.
         counttimes -= 0.5
         CountTimem = Int((counttimes / 60))
-        CountTimeu = Int(CountTimem / 60)
+        CountTimeh = Int(CountTimem / 60)
         ' Ticks arrive every 500 ms, so the run ends after SetTime*120 ticks. For example, 1 h 30
         ' min gives SetTime 90 and ends at tick 10800, which is 5400 s.
         If T = SetTime * 120 Then
@@ -208,7 +208,7 @@ ByVal dwReason As Integer) As Boolean
             End If
             MsgBox("タイマー終了")
         Else
-            Me.Text = "timer act - 残り" & CountTimeu & "時間" & (CountTimem - CountTimeu * 60) & "分" & Int((counttimes - CountTimem * 60)) & "秒"
+            Me.Text = "timer act - 残り" & CountTimeh & "時間" & (CountTimem - CountTimeh * 60) & "分" & Int((counttimes - CountTimem * 60)) & "秒"
         End If
     End Sub
 
