@@ -11,7 +11,7 @@ Public Class AboutBox1
         Dim info As New ApplicationServices.AssemblyInfo(GetType(AboutBox1).Assembly)
         Me.Text = String.Format("{0} のバージョン情報", info.Title)
         LabelProductName.Text = info.ProductName
-        LabelVersion.Text = String.Format("バージョン {0}", info.Version.ToString())
+        LabelVersion.Text = String.Format("バージョン {0}", info.Version)
         Me.Controls.AddRange(New Control() {LabelProductName, LabelVersion, OKButton})
         Me.AcceptButton = OKButton
         Me.ClientSize = New Size(260, 100)

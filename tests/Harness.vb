@@ -85,7 +85,7 @@ Friend Class Answers
                 Dim text As FieldInfo = box.GetType().GetField("msgbox_text", Hidden)
                 If text Is Nothing Then
                     ' Any other dialog is closed with its OK button.
-                    CType(box.AcceptButton, Button).PerformClick()
+                    box.AcceptButton.PerformClick()
                 Else
                     Said.Add(text.GetValue(box))
                     box.DialogResult = If(replies.Count > 0, replies.Dequeue(), DialogResult.OK)
